@@ -116,6 +116,14 @@ Public Class Form1
         Exit Sub
 
     End Sub
+    ''' <summary>
+    ''' Registers the key for the form and sets HotKeyLParam to the lParam that WM_HOTKEY carries
+    ''' for it: the modifier flags in the low word and the virtual key in the high word.
+    ''' </summary>
+    Private Sub SetRegisterHotKey(ByVal hWnd As IntPtr, ByVal vk As Keys, ByVal modifiers As KeyModifiers, ByVal hotKeyId As Integer, ByRef HotKeyLParam As IntPtr)
+        Win32.RegisterHotKey(hWnd, hotKeyId, modifiers, vk)
+        HotKeyLParam = New IntPtr((vk << 16) Or modifiers)
+    End Sub
     Private Sub RemoveHotKey()
         Win32.UnregisterHotKey(Me.Handle, id)
     End Sub
@@ -589,7 +597,7 @@ Public Class Form1
                 PosData = StartPos(0) & "," & StartPos(1) & "," & EndPos(0) & "," & EndPos(1)
                 Col_PosList.Add(PosData, "P3")
                 StartPos(0) = EndPos(0)  'x1
-                StartPos(1) = EndPos(1)  'y1
+                StartPos(1) = DeskTopH - (DeskTopH - DeskTopHCH) 'y1
                 EndPos(0) = DeskTopW - (DeskTopWCH)  'x2
                 EndPos(1) = DeskTopH - DeskTopHCH 'y2
                 PosData = StartPos(0) & "," & StartPos(1) & "," & EndPos(0) & "," & EndPos(1)
