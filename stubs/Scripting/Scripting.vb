@@ -1,12 +1,14 @@
 ' Stand-in for the COM Microsoft Scripting Runtime (scrrun.dll), which these machines lack: only
-' the members that WindowOrder2 calls, reading and writing real files in the system's default
-' text encoding.
+' the members that WindowOrder2 calls, reading and writing real files as UTF-8 without a byte
+' order mark.
 
 Public Enum IOMode
     ForReading = 1
 End Enum
 
 Public Class FileSystemObjectClass
+    Private Shared ReadOnly TextEncoding As New UTF8Encoding(False)
+
     Public Function FileExists(ByVal FileSpec As String) As Boolean
         Return File.Exists(FileSpec)
     End Function
@@ -15,12 +17,12 @@ Public Class FileSystemObjectClass
     ''' Reads the whole file at once, so no handle stays open when the stream is not closed.
     ''' </summary>
     Public Function OpenTextFile(ByVal FileName As String, ByVal IOMode As IOMode) As TextStream
-        Return New TextStream(New StringReader(File.ReadAllText(FileName, Encoding.Default)), Nothing)
+        Return New TextStream(New StringReader(File.ReadAllText(FileName, TextEncoding)), Nothing)
     End Function
 
     Public Function CreateTextFile(ByVal FileName As String, ByVal Overwrite As Boolean) As TextStream
         Dim Mode As FileMode = If(Overwrite, FileMode.Create, FileMode.CreateNew)
-        Return New TextStream(Nothing, New StreamWriter(New FileStream(FileName, Mode), Encoding.Default))
+        Return New TextStream(Nothing, New StreamWriter(New FileStream(FileName, Mode), TextEncoding))
     End Function
 End Class
 
