@@ -117,12 +117,12 @@ Public Class Form1
 
     End Sub
     ''' <summary>
-    ''' Registers the key for the form and sets HotKeyLParam to the lParam that WM_HOTKEY carries
+    ''' Registers the key for the form and sets hotKeyLParam to the lParam that WM_HOTKEY carries
     ''' for it: the modifier flags in the low word and the virtual key in the high word.
     ''' </summary>
-    Private Sub SetRegisterHotKey(ByVal hWnd As IntPtr, ByVal vk As Keys, ByVal modifiers As KeyModifiers, ByVal hotKeyId As Integer, ByRef HotKeyLParam As IntPtr)
+    Private Sub SetRegisterHotKey(ByVal hWnd As IntPtr, ByVal vk As Keys, ByVal modifiers As KeyModifiers, ByVal hotKeyId As Integer, ByRef hotKeyLParam As IntPtr)
         Win32.RegisterHotKey(hWnd, hotKeyId, modifiers, vk)
-        HotKeyLParam = New IntPtr((vk << 16) Or modifiers)
+        hotKeyLParam = New IntPtr((vk << 16) Or modifiers)
     End Sub
     Private Sub RemoveHotKey()
         Win32.UnregisterHotKey(Me.Handle, id)
