@@ -53,6 +53,31 @@ Public MustInherit Class DesktopTest
         Return Nothing
     End Function
 
+    ''' <summary>
+    ''' The windows' bounds, "x,y,width,height", joined by "|".
+    ''' </summary>
+    Protected Shared Function Bounds(ParamArray windows() As Long) As String
+        Return String.Join("|", windows.Select(Function(h) Window(h).Split(" "c)(0)))
+    End Function
+
+    Protected Shared Function States(ParamArray windows() As Long) As String()
+        Return windows.Select(Function(h) Window(h).Split(" "c)(1)).ToArray()
+    End Function
+
+    ''' <summary>
+    ''' The split boxes 縦センター and 横センター, as "x y".
+    ''' </summary>
+    Protected Function Splits() As String
+        Return Form.TextBox1.Text & " " & Form.TextBox2.Text
+    End Function
+
+    ''' <summary>
+    ''' The check boxes 1 to 4.
+    ''' </summary>
+    Protected Function Checks() As Boolean()
+        Return {Form.CheckBox1.Checked, Form.CheckBox2.Checked, Form.CheckBox3.Checked, Form.CheckBox4.Checked}
+    End Function
+
     Protected Function List() As String
         Return String.Join("|", Form.ListBox1.Items.Cast(Of Object))
     End Function

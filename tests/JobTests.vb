@@ -11,7 +11,7 @@ Public Class JobTests
         Assert.Equal("@1920x1080", Form.ToolStripStatusLabel1.Text)
         Assert.Equal("Alpha|* Beta|Gamma", List())
         Assert.True(Form.RadioButton2.Checked)
-        Assert.Equal("800 600", Form.TextBox1.Text & " " & Form.TextBox2.Text)
+        Assert.Equal("800 600", Splits())
         Assert.Equal("True True False False", MenuState())
     End Sub
 
@@ -52,7 +52,7 @@ Public Class JobTests
         Form.TextBox1.Text = "800"
         Form.TextBox2.Text = "600"
         Form.Button4.PerformClick()
-        Assert.Equal(slots, String.Join("|", {1, 2, 3, 4}.Select(Function(h) Window(h).Split(" "c)(0))))
+        Assert.Equal(slots, Bounds(1, 2, 3, 4))
         Assert.Equal(menu, MenuState())
     End Sub
 
@@ -142,14 +142,14 @@ Public Class JobTests
         Start(Folders)
         Form.CheckBox1.Checked = True
         Form.Button3.PerformClick()
-        Assert.Equal({"maximized", "minimized", "maximized"}, {1, 2, 3}.Select(Function(h) Window(h).Split(" "c)(1)))
+        Assert.Equal({"maximized", "minimized", "maximized"}, States(1, 2, 3))
 
         Form.Button1.PerformClick()
-        Assert.Equal({"minimized", "minimized", "minimized"}, {1, 2, 3}.Select(Function(h) Window(h).Split(" "c)(1)))
+        Assert.Equal({"minimized", "minimized", "minimized"}, States(1, 2, 3))
 
         Form.CheckBox1.Checked = False
         Form.Button3.PerformClick()
-        Assert.Equal({"maximized", "maximized", "maximized"}, {1, 2, 3}.Select(Function(h) Window(h).Split(" "c)(1)))
+        Assert.Equal({"maximized", "maximized", "maximized"}, States(1, 2, 3))
     End Sub
 
     <Fact>
@@ -162,7 +162,7 @@ Public Class JobTests
         SetLayout(1, "1000", "500")
         Form.ComboBox1.SelectedIndex = 0
         Assert.True(Form.RadioButton3.Checked)
-        Assert.Equal("800 600", Form.TextBox1.Text & " " & Form.TextBox2.Text)
+        Assert.Equal("800 600", Splits())
     End Sub
 
     <Fact>
@@ -181,7 +181,7 @@ Public Class JobTests
             Form.ComboBox1.SelectedIndex = 0
         End Using
         Assert.Equal("X型 がありません", message)
-        Assert.Equal("700 500", Form.TextBox1.Text & " " & Form.TextBox2.Text)
+        Assert.Equal("700 500", Splits())
     End Sub
 
     <Fact>
@@ -203,8 +203,8 @@ Public Class JobTests
         File.WriteAllText(ConfigPath, settings)
         Start(Folders)
         Assert.True(Form.RadioButton2.Checked)
-        Assert.Equal("700 500", Form.TextBox1.Text & " " & Form.TextBox2.Text)
-        Assert.Equal({True, False, True, True}, {Form.CheckBox1.Checked, Form.CheckBox2.Checked, Form.CheckBox3.Checked, Form.CheckBox4.Checked})
+        Assert.Equal("700 500", Splits())
+        Assert.Equal({True, False, True, True}, Checks())
         Assert.Equal("T型 , 900 , 400", Form.ComboBox1.Items(0))
         Assert.Equal("Alpha|* Beta", List())
         Assert.Equal("12$+$Alpha", Form.Col_PosSet(1))

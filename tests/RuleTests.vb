@@ -12,12 +12,12 @@ Public Class RuleTests
     <InlineData("PosFix#True|PosSet#14$+$Beta", 1, "0,0,800,1080|800,0,1120,1080|0,0,800,1080")>
     <InlineData("PosFix#True|PosSet#21$+$Beta|PosSet#12$+$Beta", 3, "0,0,800,600|800,0,1120,600|0,600,800,480")>
     <InlineData("PosFix#False|PosSet#13$+$Beta", 3, "0,0,800,600|800,0,1120,600|0,600,800,480")>
-    Public Sub PositionFixRows(ByVal config As String, ByVal layout As Integer, ByVal bounds As String)
+    Public Sub PositionFixRows(ByVal config As String, ByVal layout As Integer, ByVal expected As String)
         File.WriteAllText(ConfigPath, config.Replace("|", vbCrLf))
         Start(Folders)
         SetLayout(layout, "800", "600")
         Form.Button4.PerformClick()
-        Assert.Equal(bounds, String.Join("|", {1, 2, 3}.Select(Function(h) Window(h).Split(" "c)(0))))
+        Assert.Equal(expected, Bounds(1, 2, 3))
     End Sub
 
     <Fact>
@@ -37,16 +37,16 @@ Public Class RuleTests
         File.WriteAllText(ConfigPath, String.Join(vbCrLf, " minchk #True", "FOLDER# True ", "Hidden#true", "PosFix#Yes",
                                                   "lastuse#左右 , 100 , 100", "LastUse#ト型 , 800 , 600#note", "no separator"))
         Start(Folders)
-        Assert.Equal({True, True, False, False}, {Form.CheckBox1.Checked, Form.CheckBox2.Checked, Form.CheckBox3.Checked, Form.CheckBox4.Checked})
+        Assert.Equal({True, True, False, False}, Checks())
         Assert.True(Form.RadioButton5.Checked)
-        Assert.Equal("800 600", Form.TextBox1.Text & " " & Form.TextBox2.Text)
+        Assert.Equal("800 600", Splits())
     End Sub
 
     <Fact>
     Public Sub StartWithoutConfigKeepsTheDefaults()
         Start(Folders)
-        Assert.Equal("1920 1080", Form.TextBox1.Text & " " & Form.TextBox2.Text)
-        Assert.Equal({False, False, False, False}, {Form.CheckBox1.Checked, Form.CheckBox2.Checked, Form.CheckBox3.Checked, Form.CheckBox4.Checked})
+        Assert.Equal("1920 1080", Splits())
+        Assert.Equal({False, False, False, False}, Checks())
         Assert.Empty(Form.ComboBox1.Items)
     End Sub
 
