@@ -194,6 +194,7 @@ Public Class Form1
         Dim DataArray() As String
         Dim Folder_spec, buf, fbuf As String
         Dim File As Scripting.FileSystemObjectClass
+        Dim Stream As Scripting.TextStream
         Dim MyArray() As String
         Dim ChkKeyword As String
         Dim LastUseData As String = ""
@@ -203,7 +204,9 @@ Public Class Form1
         If Not File.FileExists(Folder_spec) = True Then
             Exit Sub
         End If
-        buf = File.OpenTextFile(Folder_spec, Scripting.IOMode.ForReading).ReadAll
+        Stream = File.OpenTextFile(Folder_spec, Scripting.IOMode.ForReading)
+        buf = Stream.ReadAll
+        Stream.Close()
         File = Nothing
         DataArray = Split(buf, vbCrLf)
         For Each fbuf In DataArray

@@ -60,8 +60,12 @@ Public Class Form2
         Dim TgtProcessName As String
 
         GetWindowThreadProcessId(CInt(TGThWnd), TGTPid)
-        ' If the window's process has exited since the list was built, GetProcessById throws.
-        TGTProcess = System.Diagnostics.Process.GetProcessById(TGTPid)
+        ' If the window's process has exited since the list was built, it has no name and "" is returned.
+        Try
+            TGTProcess = System.Diagnostics.Process.GetProcessById(TGTPid)
+        Catch ex As ArgumentException
+            Return ""
+        End Try
         TgtProcessName = TGTProcess.ProcessName.ToString
 
         Return TgtProcessName
@@ -78,6 +82,7 @@ Public Class Form2
         ' The window collection is looked up by the text shown in ListBox1 to get the window
         ' handle.
         CheckProcessName = ChkProcessName(Col_WindowsList(ListBox1.SelectedItem.ToString()))
+        If CheckProcessName = "" Then Exit Sub
 
         For Each X In ListBox_TGT.Items
             '重複なし

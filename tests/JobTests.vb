@@ -240,6 +240,9 @@ Public Class JobTests
                                          editor.Button8.PerformClick()
                                          editor.Button8.PerformClick()
                                          editor.Button12.PerformClick()
+                                         ' Beta's program exits and takes its window along: プロセスで追加 4 adds nothing.
+                                         SetDesktop(Folders(0), Folders(2), Folders(3))
+                                         editor.Button9.PerformClick()
                                          editor.ListBox14.SelectedIndex = 0
                                          Raise(editor.ListBox14, "OnKeyDown", New KeyEventArgs(Keys.Delete))
                                          editor.Button1.PerformClick()
