@@ -60,7 +60,8 @@ Public Class Form2
         Dim TgtProcessName As String
 
         GetWindowThreadProcessId(CInt(TGThWnd), TGTPid)
-        ' If the window's process has exited since the list was built, it has no name and "" is returned.
+        ' If the window's process has exited since the list was built, it has no name and "" is
+        ' returned.
         Try
             TGTProcess = System.Diagnostics.Process.GetProcessById(TGTPid)
         Catch ex As ArgumentException

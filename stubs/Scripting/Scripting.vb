@@ -13,9 +13,6 @@ Public Class FileSystemObjectClass
         Return File.Exists(FileSpec)
     End Function
 
-    ''' <summary>
-    ''' Reads the whole file at once, so no handle stays open when the stream is not closed.
-    ''' </summary>
     Public Function OpenTextFile(ByVal FileName As String, ByVal IOMode As IOMode) As TextStream
         Return New TextStream(New StringReader(File.ReadAllText(FileName, TextEncoding)), Nothing)
     End Function
