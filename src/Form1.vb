@@ -128,7 +128,7 @@ Public Class Form1
         Win32.UnregisterHotKey(Me.Handle, id)
     End Sub
     Private Sub Form1_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
-        Call Me.AcitveWinList()
+        Call Me.ActiveWinList()
         Me.Visible = True
     End Sub
     ''' <summary>
@@ -162,7 +162,7 @@ Public Class Form1
         '設定読み込み
         Call ConfigLoad()
         'アクティブウィンドウリスト取得
-        Call Me.AcitveWinList()
+        Call Me.ActiveWinList()
         'ポジション設定
         Call SetPos()
     End Sub
@@ -326,7 +326,7 @@ Public Class Form1
     ''' must stay identical to it. Only each process's main window is listed, so a second window of
     ''' the same program does not appear; explorer windows come from FolderList instead.
     ''' </summary>
-    Private Sub AcitveWinList()
+    Private Sub ActiveWinList()
         Dim proc As Process
         Dim MainTitle As String
         Dim removeflg As Boolean
@@ -703,7 +703,7 @@ Public Class Form1
         ' window moves.
         Call SetPos()
         'フォームアクティブ化、ListBox作成
-        Call Me.AcitveWinList()
+        Call Me.ActiveWinList()
         '最小化されていないウィンドウのリストを取得
 
         Dim FixPosStr As String = ""
@@ -738,7 +738,7 @@ Public Class Form1
             Call Me.ReposWindow(ConfigWindows, FixPosStr)
         Next
         '再アクティブ化、ListBox作成
-        Call Me.AcitveWinList()
+        Call Me.ActiveWinList()
         ' The list was rebuilt just above because restoring windows changes their "* " markers,
         ' which are part of the keys.
         Me.Activate()
@@ -769,13 +769,13 @@ Public Class Form1
             res = Win32.ShowWindow(hWnd, 2)
         End If
         'フォームアクティブ化、ListBox作成
-        Call Me.AcitveWinList()
+        Call Me.ActiveWinList()
 
         Me.Activate()
     End Sub
     Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         'フォームアクティブ化、ListBox作成
-        Call Me.AcitveWinList()
+        Call Me.ActiveWinList()
         '最小化されていないウィンドウのリストを取得
         For Each ConfigWindows In Me.col_ViewWindows
             If Me.CheckBox1.Checked = True Then '最小化されたウィンドウは処理しない
@@ -787,19 +787,19 @@ Public Class Form1
             Win32.ShowWindow(ConfigWindows, 3)
         Next
         'フォームアクティブ化、ListBox作成
-        Call Me.AcitveWinList()
+        Call Me.ActiveWinList()
         Me.Activate()
     End Sub
     Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         'フォームアクティブ化、ListBox作成
-        Call Me.AcitveWinList()
+        Call Me.ActiveWinList()
         '最小化されていないウィンドウのリストを取得
         For Each ConfigWindows In Me.col_ViewWindows
             ' Style 2 minimizes every listed window, whatever CheckBox1 says.
             Win32.ShowWindow(ConfigWindows, 2)
         Next
         'フォームアクティブ化、ListBox作成
-        Call Me.AcitveWinList()
+        Call Me.ActiveWinList()
         Me.Activate()
     End Sub
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
@@ -922,7 +922,7 @@ Public Class Form1
     ''' Adds one folder window under the same rules as the main list: exclusion by trimmed title, "*
     ''' " for a minimized window and " *" per duplicate.
     ''' </summary>
-    Private Sub SUB_EnumrateWindows(ByVal hWnd As IntPtr, ByVal pTitle As String)
+    Private Sub SUB_EnumerateWindows(ByVal hWnd As IntPtr, ByVal pTitle As String)
         Dim removeflg As Boolean
         Dim removeItem As Object
 
@@ -966,7 +966,7 @@ Public Class Form1
                 p = Process.GetProcessById(pid)
                 progress = title.ToString
                 If p.ProcessName = "explorer" Then
-                    Form1.SUB_EnumrateWindows(hWnd, progress) 'ウィンドウのハンドルをコレクションに加える
+                    Form1.SUB_EnumerateWindows(hWnd, progress) 'ウィンドウのハンドルをコレクションに加える
                 End If
             End If
         End If
@@ -1074,7 +1074,7 @@ Public Class Form1
 
     ''' <summary>
     ''' Strips one leading and one trailing "*" together with the spaces next to them, so "* Report
-    ''' *" is stored as "Report", the bare title AcitveWinList compares. Duplicates are not checked.
+    ''' *" is stored as "Report", the bare title ActiveWinList compares. Duplicates are not checked.
     ''' The exclusion takes effect at the next rebuild and is saved on close.
     ''' </summary>
     Private Sub 除外リストへ追加ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 除外リストへ追加ToolStripMenuItem.Click
