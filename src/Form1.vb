@@ -113,8 +113,6 @@ Public Class Form1
         SetRegisterHotKey(Me.Handle, Keys.NumPad2, KeyModifiers.Alt Or KeyModifiers.Control, id, lParam2)
         SetRegisterHotKey(Me.Handle, Keys.NumPad3, KeyModifiers.Alt Or KeyModifiers.Control, id, lParam3)
         SetRegisterHotKey(Me.Handle, Keys.NumPad4, KeyModifiers.Alt Or KeyModifiers.Control, id, lParam4)
-        Exit Sub
-
     End Sub
     ''' <summary>
     ''' Registers the key for the form and sets hotKeyLParam to the lParam that WM_HOTKEY carries
@@ -414,7 +412,6 @@ Public Class Form1
     Private Sub SetPos()
         Dim PosData As String = ""
         Dim radio_item As RadioButton
-        Dim ChkString As String
         Dim StartPos(2), EndPos(2), DeskTopWCH, DeskTopHCH As Integer
 
         'テキストボックスのデータ確認
@@ -452,8 +449,7 @@ Public Class Form1
         For Each PosDataItem In Col_PosList
             Col_PosList.Remove(1)
         Next
-        ChkString = PosData
-        Select Case ChkString
+        Select Case PosData
 
             ' Side by side: P1 is the part left of the split and P2 the rest of the width, both at
             ' full height. Example for width 1920 and split 800: "0,0,800,1080" and
@@ -614,9 +610,8 @@ Public Class Form1
     ''' </summary>
     Private Sub ReposWindow(ByVal TgthWnd As IntPtr, ByVal PmsStr As String)
         Dim res As Long
-        Dim setstr As String = PmsStr.ToString
         Dim buf() As String
-        buf = setstr.Split(","c)
+        buf = PmsStr.Split(","c)
         ' Restoring comes before the move so that the given bounds are the last ones applied.
         If Win32.IsZoomed(TgthWnd) Then ' ウィンドウが最大化されている
             'ShowWindow関数によって、最大化が解除される
@@ -639,7 +634,7 @@ Public Class Form1
         Dim FIXPOS_STR As String = ""
         Dim pid As Long
         Dim title As New StringBuilder(4096)
-        Dim winProc As New Process
+        Dim winProc As Process
         Dim WinProcess As String = ""
         Dim WinTitle As String = ""
 
@@ -654,16 +649,13 @@ Public Class Form1
             GetWindowThreadProcessId(hWnd, pid)
             winProc = Process.GetProcessById(pid)
             WinProcess = winProc.ProcessName
-            With winProc
-                Dim acwinname As String = title.ToString
-                ' Folder windows all belong to explorer, so their own window text is used; other
-                ' processes are matched by their main window title.
-                If winProc.ProcessName = "explorer" Then
-                    WinTitle = acwinname
-                Else
-                    WinTitle = winProc.MainWindowTitle
-                End If
-            End With
+            ' Folder windows all belong to explorer, so their own window text is used; other
+            ' processes are matched by their main window title.
+            If winProc.ProcessName = "explorer" Then
+                WinTitle = title.ToString
+            Else
+                WinTitle = winProc.MainWindowTitle
+            End If
         End If
 
         For Each RowData In Col_PosSet
@@ -842,9 +834,7 @@ Public Class Form1
     ''' </summary>
     Private Sub PresetLoad(ByVal TGTString As String)
         Dim MyArray() As String
-        Dim TGT As String
-        TGT = TGTString
-        MyArray = TGT.Split(","c)
+        MyArray = TGTString.Split(","c)
 
         Select Case Trim(MyArray(0))
             Case "左右"
@@ -956,17 +946,15 @@ Public Class Form1
         'タイトルを取得するためのバッファを確保する
         Dim title As New StringBuilder(4096)
 
-        Dim pid As Integer = Nothing
-        Dim p As New Process
-        Dim progress As String
+        Dim pid As Integer
+        Dim p As Process
         If IsWindowVisible(hWnd) Then
             'ウィンドウのタイトルを取得する
             If GetWindowText(hWnd, title, 4096) Then
                 GetWindowThreadProcessId(hWnd, pid)
                 p = Process.GetProcessById(pid)
-                progress = title.ToString
                 If p.ProcessName = "explorer" Then
-                    Form1.SUB_EnumerateWindows(hWnd, progress) 'ウィンドウのハンドルをコレクションに加える
+                    Form1.SUB_EnumerateWindows(hWnd, title.ToString) 'ウィンドウのハンドルをコレクションに加える
                 End If
             End If
         End If
@@ -1010,8 +998,7 @@ Public Class Form1
             Exit Sub
         End If
         'メニュー表示
-        Dim menuPos As New System.Drawing.Point
-        menuPos = e.Location
+        Dim menuPos As Point = e.Location
         menuPos.X += ContextMenuStrip2.Width '押下した位置からメニュー表示
         menuPos.Y += ContextMenuStrip2.Height * 1.5 '押下した位置からメニュー表示
         '右クリック以外は表示しない
@@ -1059,7 +1046,6 @@ Public Class Form1
     ''' Form2 gets a copy of the current titles and is shown modally.
     ''' </summary>
     Private Sub LinkLabel1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
-        Dim frm As Form = Form2
         'ListBox内容を反映
         Form2.ListBox1.Items.Clear()
         Dim viewitem As Object
@@ -1068,7 +1054,7 @@ Public Class Form1
             Form2.ListBox1.Items.Add(viewitem.ToString)
         Next
         'フォームの表示(モーダル画面)
-        frm.ShowDialog()
+        Form2.ShowDialog()
 
     End Sub
 

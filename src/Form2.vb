@@ -57,7 +57,6 @@ Public Class Form2
     Private Function ChkProcessName(ByVal TGThWnd As System.IntPtr) As String
         Dim TGTPid As Long
         Dim TGTProcess As System.Diagnostics.Process
-        Dim TgtProcessName As String
 
         GetWindowThreadProcessId(CInt(TGThWnd), TGTPid)
         ' If the window's process has exited since the list was built, it has no name and "" is
@@ -67,9 +66,7 @@ Public Class Form2
         Catch ex As ArgumentException
             Return ""
         End Try
-        TgtProcessName = TGTProcess.ProcessName.ToString
-
-        Return TgtProcessName
+        Return TGTProcess.ProcessName
 
 
     End Function
