@@ -1069,7 +1069,7 @@ Public Class Form1
         End If
         Dim RemoveList As String
         Dim BufPos As Integer
-        'ムームート起動分の「*」をとる
+        '最小化と重複の「*」をとる
         RemoveList = Me.ListBox1.SelectedItem.ToString
         BufPos = InStr(RemoveList, "*")
         If BufPos > 0 Then

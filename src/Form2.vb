@@ -40,13 +40,13 @@ Public Class Form2
                 Continue For
             End If
 
-            Dim TEMP() As String = Split(X.ToString, "$+$")
+            Dim PosSetArray() As String = Split(X.ToString, "$+$")
             ' The text before "$+$" must be numeric for CInt, and only slots 11–14 and 21–24 are
             ' loaded.
-            Select Case CInt(TEMP(0))
+            Select Case CInt(PosSetArray(0))
                 Case 11, 12, 13, 14, 21, 22, 23, 24
-                    Dim TempListBox As ListBox = CType(Col_ListBox(TEMP(0)), ListBox)
-                    TempListBox.Items.Add(Trim(TEMP(1)))
+                    Dim TempListBox As ListBox = CType(Col_ListBox(PosSetArray(0)), ListBox)
+                    TempListBox.Items.Add(Trim(PosSetArray(1)))
                 Case Else
             End Select
         Next
