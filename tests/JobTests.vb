@@ -1,5 +1,5 @@
 ''' <summary>
-''' One test for each job of the program, in the order of the jobs list.
+''' One test for each thing the program does, done as a user does it.
 ''' </summary>
 Public Class JobTests
     Inherits DesktopTest

@@ -1,5 +1,6 @@
 ''' <summary>
-''' The rules that the jobs rest on: position fixes, hot key targets, settings and exclusions.
+''' The rules that the program's work rests on: position fixes, hot key targets, settings and
+''' exclusions.
 ''' </summary>
 Public Class RuleTests
     Inherits DesktopTest
