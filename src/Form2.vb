@@ -58,7 +58,7 @@ Public Class Form2
         Dim TGTPid As Long
         Dim TGTProcess As System.Diagnostics.Process
 
-        GetWindowThreadProcessId(CInt(TGThWnd), TGTPid)
+        GetWindowThreadProcessId(TGThWnd, TGTPid)
         ' If the window's process has exited since the list was built, it has no name and "" is
         ' returned.
         Try
